@@ -1,0 +1,9 @@
+Public Class About
+
+    ''' <summary>
+    ''' The only way to close, since ControlBox is turned off.
+    ''' </summary>
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Me.Close()
+    End Sub
+End Class
