@@ -149,7 +149,7 @@ Partial Class DNS
         Me.Updatelable1.Location = New System.Drawing.Point(12, 41)
         Me.Updatelable1.Name = "Updatelable1"
         Me.Updatelable1.SaveName = "DNS.zip"
-        Me.Updatelable1.Size = New System.Drawing.Size(201, 30)
+        Me.Updatelable1.Size = New System.Drawing.Size(250, 30)
         Me.Updatelable1.TabIndex = 5
         Me.Updatelable1.URL = "DNS.txt"
         '
