@@ -9,11 +9,10 @@ Public Class ModalDialogs
     Implements IDisposable
 
     Public ReadOnly Texts As New List(Of String)
-    Private ReadOnly Answer As Action(Of Form)
+    Public Answer As Action(Of Form)
     Private WithEvents Ticker As New Timer With {.Interval = 50}
 
-    Public Sub New(Optional ByVal Answer As Action(Of Form) = Nothing)
-        Me.Answer = Answer
+    Public Sub New()
         Ticker.Start()
     End Sub
 
