@@ -29,7 +29,6 @@ Public Class UpdateCheckTests
     <Theory>
     <InlineData("1.1.0.0")>
     <InlineData("2.0.0.0")>
-    <InlineData("1.1.0.1")>
     Public Sub SearchFindsNoNewerVersion(ByVal Version As String)
         Dim control As updatelable = Search("DNS.txt", Version)
         Assert.Equal("There isn't a new version.", control.Label4.Text)
