@@ -105,8 +105,11 @@ Public Class DneEngineInserter
         End If
 
 
-        ' Clearing bit 0 turns the stored code pointer into an even address before it is mapped to
-        ' a file offset.
+        ' The engine takes its RAM address from the day-and-night routine, so that routine must be
+        ' installed: insertDAN writes &H08 at its hook, DIsub.
+        If DNS.ROM(DIsub) <> &H8 Then Return False
+        ' NIsub holds the hook's pointer to that routine. Clearing bit 0 turns it into an even
+        ' address before it is mapped to a file offset.
         DIsub = bytefunctions.getOffset(NIsub) And &HFFFFFFFEL
         ' Subtracting &H8000000 maps a ROM pointer to a file offset, e.g. &H8A1A14 becomes
         ' &HA1A14.
@@ -148,7 +151,7 @@ Public Class DneEngineInserter
     End Function
 
     Public Function SetJumpForRom() As Boolean
-        If DNS.ROMCODE Like "BPR?" Or DNS.ROMCODE Like "BPG?" Then
+        If DNS.ROMCODE Like "BPR?" Or DNS.ROMCODE Like "BPG?" Or DNS.ROMCODE Like "BPE?" Or DNS.ROMCODE Like "AX??" Then
             If DNS.ROMCODE Like "AX?D" Or DNS.ROMCODE Like "AX?F" Then
                 DNEJUMP = &H3F736
             ElseIf DNS.ROMCODE Like "AX?E" Then

@@ -231,7 +231,7 @@ Public Class DanPatcher
     Public Function eraseDAN(ByVal HexOffset As String) As Boolean
         Dim Offset As Long = OffsetfromHex(HexOffset)
         ' The jump bytes and pointer are restored only after the fill succeeds.
-        If eraseBytesinROM(Offset, &HFF, 292) = False Then Return False
+        If eraseBytesinROM(Offset, &HFF, 300) = False Then Return False
         Return CBool(erasePointerData())
     End Function
     Public Function LoadFromRom() As Boolean

@@ -287,7 +287,7 @@ Public Class SeasonRomPatcher
             SJUMPPalT2 = &H57188
             SJUMPAniT2 = &H7344C
             SJUMPInfoT2 = &H569B4
-            SJUMPBlock = &H58278
+            SJUMPBlock = &H58274
         ElseIf DNS.ROMCODE = "AXVI" Then
             SJUMPTilesT1 = &H5707C
             SJUMPFROM = &H57080

@@ -4,12 +4,14 @@ Public Class EvolutionTests
     <Fact>
     Public Sub TheEngineGoesInAfterTheDayAndNightRoutineAndOnlyOnce()
         Dim dns As Global.DNS.DNS = Open(CleanRom("BPRE"))
-        dns.Button4.PerformClick()
         dns.Button7.PerformClick()
         Dim dnsx As Global.DNS.DNSX = Global.DNS.My.MyProject.Forms.DNSX
         Assert.Equal("FFFF00", dnsx.TextBox1.Text)
+        ' Without the day-and-night routine there is no RAM address to take.
         dnsx.Button1.PerformClick()
-        Assert.Equal({"Done!", "Done!"}, Dialogs.Texts)
+        dns.Button4.PerformClick()
+        dnsx.Button1.PerformClick()
+        Assert.Equal({"Failed!", "Done!", "Done!"}, Dialogs.Texts)
         ' The RAM address that the day-and-night routine stored, in both halves.
         Assert.Equal({0, &HC0, 3, 2}, Bytes(&HFFFF00 + 20, 4))
         Assert.Equal({0, &HC0, 3, 2}, Bytes(&HFFFF00 + 52, 4))
@@ -26,8 +28,12 @@ Public Class EvolutionTests
     End Sub
 
     <Fact>
-    Public Sub AnAxRomLeavesTheWindowDisabled()
-        Open(CleanRom("AXVE")).Button7.PerformClick()
-        Assert.False(Global.DNS.My.MyProject.Forms.DNSX.GroupBox1.Enabled)
+    Public Sub AnAxRomTakesTheEngineAtItsOwnJump()
+        Dim dns As Global.DNS.DNS = Open(CleanRom("AXVE"))
+        dns.Button4.PerformClick()
+        dns.Button7.PerformClick()
+        Global.DNS.My.MyProject.Forms.DNSX.Button1.PerformClick()
+        Assert.Equal({"Done!", "Done!"}, Dialogs.Texts)
+        Assert.Equal({0, &HFF, &HFF, 8, &H20, &HFF, &HFF, 8}, Bytes(&H3F562 + &H2E, 8))
     End Sub
 End Class

@@ -41,4 +41,13 @@ Public Class SeasonsTests
         Assert.Equal({8, 71}, Bytes(&H56D3A + 2, 2))
         Assert.Equal({&HA9, 2, &HB0, 8}, Bytes(&H56D3A + 14, 4))
     End Sub
+
+    <Fact>
+    Public Sub TheFrenchAxRomGetsItsBlockStubAtItsBlockSite()
+        Dim rom As Byte() = CleanRom("AXVF")
+        rom(&H57155) = &HB5
+        Open(rom).Button6.PerformClick()
+        Assert.Equal({0, &H49, 8, &H47, &HEF, 2, &HB0, 8}, Bytes(&H58274, 8))
+        Assert.Equal({&H89, &H82, 5, 8, &H91, &H82, 5, 8}, Bytes(Engine + &H14C, 8))
+    End Sub
 End Class

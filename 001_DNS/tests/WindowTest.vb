@@ -18,8 +18,8 @@ Public MustInherit Class WindowTest
 
     ''' <summary>
     ''' 16 MiB of &amp;HFF with the game code at &amp;HAC and the clean bytes the patchers look for:
-    ''' the day-and-night hook, &amp;HB5 after the first seasons patch point and, for BPRE, the
-    ''' pointers into the game's code that the evolution jump holds.
+    ''' the day-and-night hook, &amp;HB5 after the first seasons patch point and the pointers into the
+    ''' game's code that the evolution jump holds.
     ''' </summary>
     Protected Shared Function CleanRom(ByVal Code As String) As Byte()
         Dim rom(&HFFFFFF) As Byte
@@ -33,8 +33,9 @@ Public MustInherit Class WindowTest
         Dim jumpFrom() As Byte = {0, 2, 0, &H80}
         jumpFrom.CopyTo(rom, hook + &H32)
         rom(If(Code = "BPRE", &H59A55, &H56D29)) = &HB5
-        BitConverter.GetBytes(&H8042F01).CopyTo(rom, DNEJUMP + &H2A)
-        BitConverter.GetBytes(&H8042F41).CopyTo(rom, DNEJUMP + &H2E)
+        Dim jump As Integer = If(Code = "BPRE", DNEJUMP, &H3F562)
+        BitConverter.GetBytes(&H8042F01).CopyTo(rom, jump + &H2A)
+        BitConverter.GetBytes(&H8042F41).CopyTo(rom, jump + &H2E)
         Return rom
     End Function
 
