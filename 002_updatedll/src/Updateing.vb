@@ -33,8 +33,8 @@ Public Class Updateing
         ' Both url and path must be non-empty, otherwise nothing is downloaded.
         If url <> "" And path <> "" Then
             Dim buffer(1023) As Byte
-            Dim reader As BinaryReader
-            Dim writer As BinaryWriter
+            Dim reader As BinaryReader = Nothing
+            Dim writer As BinaryWriter = Nothing
             Dim readLen As Integer
             Dim copied As Long = 0
 
@@ -50,6 +50,8 @@ Public Class Updateing
                     readLen = reader.Read(buffer, 0, 1024)
                     writer.Write(buffer, 0, readLen)
                     copied += readLen
+                    ' A server may send no length or a wrong one; the last report uses the real size.
+                    If readLen = 0 Then Me.length = copied
                     BackgroundWorker1.ReportProgress(copied)
                 Loop While (readLen <> 0)
                 writer.Close()
@@ -57,6 +59,9 @@ Public Class Updateing
                 fStream.Close()
             Catch ex As Exception
                 MsgBox(ex.Message, vbExclamation, "Error")
+            Finally
+                If writer IsNot Nothing Then writer.Close()
+                If reader IsNot Nothing Then reader.Close()
             End Try
 
         End If
@@ -65,8 +70,9 @@ Public Class Updateing
     Private Sub BackgroundWorker1_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) _
         Handles BackgroundWorker1.ProgressChanged
         With ProgressBar1
-            ' The progress value is the byte count copied so far; 512 of 2048 bytes gives 25.
-            .Value = Int(e.ProgressPercentage / length * 100)
+            ' The progress value is the byte count copied so far; 512 of 2048 bytes gives 25. Until
+            ' the last report the length may be unknown (-1) or too small, so the bar stays in range.
+            .Value = Math.Min(Math.Max(Int(e.ProgressPercentage / length * 100), 0), .Maximum)
         End With
     End Sub
 

@@ -6,9 +6,9 @@ Imports System.Text.RegularExpressions.Match
 Public NotInheritable Class download
     Public Shared Function Downloaddata(ByVal url As String, ByVal Path As String) As Boolean
 
-        Dim reader As BinaryReader
+        Dim reader As BinaryReader = Nothing
         Dim Data(1023) As Byte
-        Dim writer As BinaryWriter
+        Dim writer As BinaryWriter = Nothing
         Dim bytesread As Integer
 
         Try
@@ -32,11 +32,14 @@ Public NotInheritable Class download
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error")
             Return False
+        Finally
+            If writer IsNot Nothing Then writer.Close()
+            If reader IsNot Nothing Then reader.Close()
         End Try
 
     End Function
     Public Shared Function DownloadDatatoString(ByVal url As String) As String
-        Dim reader As BinaryReader
+        Dim reader As BinaryReader = Nothing
         Dim Data(1023) As Char
         Dim bytesread As Integer
         Dim str As String = ""
@@ -55,6 +58,8 @@ Public NotInheritable Class download
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error")
             Return ""
+        Finally
+            If reader IsNot Nothing Then reader.Close()
         End Try
     End Function
 End Class

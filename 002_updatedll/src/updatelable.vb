@@ -153,6 +153,8 @@ Public Class updatelable
         Dim tmp2() As String
         tmp = Split(toolVersion, ".")
         tmp2 = Split(newtoolVersion, ".")
+        ' A part that a version leaves out counts as 0.
+        ReDim Preserve tmp(3), tmp2(3)
         'Major
         If Val(tmp(0)) < Val(tmp2(0)) Then
             Return True

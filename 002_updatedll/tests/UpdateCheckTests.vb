@@ -29,6 +29,7 @@ Public Class UpdateCheckTests
     <Theory>
     <InlineData("1.1.0.0")>
     <InlineData("2.0.0.0")>
+    <InlineData("1.1.0")>
     Public Sub SearchFindsNoNewerVersion(ByVal Version As String)
         Dim control As updatelable = Search("DNS.txt", Version)
         Assert.Equal("There isn't a new version.", control.Label4.Text)
@@ -63,8 +64,10 @@ Public Class UpdateCheckTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub UpdateingSavesTheServedFileAndCloses()
+    ''' <summary>
+    ''' Runs the download window on the package's address until it closes and returns its messages.
+    ''' </summary>
+    Private Function RunDownloadWindow() As List(Of String)
         Dim dlw As New Updateing
         Using dialogs As New ModalDialogs
             dlw.start_bgdownload("http://www.toolupdates.example/DNS.zip", Target, "Downloading new Version...", "New version downloaded!")
@@ -74,9 +77,41 @@ Public Class UpdateCheckTests
                 Threading.Thread.Sleep(10)
             Loop
             Assert.True(dlw.IsDisposed)
-            Assert.Equal({"New version downloaded!"}, dialogs.Texts)
+            Return dialogs.Texts
         End Using
+    End Function
+
+    <Fact>
+    Public Sub UpdateingSavesTheServedFileAndCloses()
+        Assert.Equal({"New version downloaded!"}, RunDownloadWindow())
         Assert.Equal(IO.File.ReadAllBytes(IO.Path.Combine(Server.Shipped, "DNS.zip")), IO.File.ReadAllBytes(Target))
+    End Sub
+
+    <Fact>
+    Public Sub UpdateingReportsSuccessWhenTheServerSendsNoLength()
+        ' This server sends no Content-Length and ends the body by closing the connection.
+        Dim body() As Byte = IO.File.ReadAllBytes(IO.Path.Combine(Server.Shipped, "DNS.zip"))
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        listener.BeginAcceptTcpClient(Sub(r)
+                                          Using client As Net.Sockets.TcpClient = listener.EndAcceptTcpClient(r), stream As IO.Stream = client.GetStream()
+                                              Dim request As New IO.StreamReader(stream)
+                                              Do Until request.ReadLine() = ""
+                                              Loop
+                                              Dim head() As Byte = Text.Encoding.ASCII.GetBytes("HTTP/1.0 200 OK" & vbCrLf & vbCrLf)
+                                              stream.Write(head, 0, head.Length)
+                                              stream.Write(body, 0, body.Length)
+                                          End Using
+                                      End Sub, Nothing)
+        Dim proxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:" & CType(listener.LocalEndpoint, Net.IPEndPoint).Port)
+        Try
+            Assert.Equal({"New version downloaded!"}, RunDownloadWindow())
+        Finally
+            Net.WebRequest.DefaultWebProxy = proxy
+            listener.Stop()
+        End Try
+        Assert.Equal(body, IO.File.ReadAllBytes(Target))
     End Sub
 
     <Fact>
