@@ -75,91 +75,91 @@ Public Class SeasonRomPatcher
     ''' together.
     ''' </summary>
     Private Function getSengine() As Byte()
-        Dim I4 As Byte()
+        Dim Engine As Byte()
         If DNS.ROMCODE Like "AX??" Then
-            I4 = My.Resources.S_AX
-            I4 = StatusbyteandHeader(I4, &H114, &H118)
+            Engine = My.Resources.S_AX
+            Engine = StatusbyteandHeader(Engine, &H114, &H118)
             ' Each slot gets a patch point plus a fixed per-game amount. For example, SJUMPTilesT1
             ' = &H59A54 plus 9 gives &H59A5D. The write order does not matter because every slot
             ' is distinct.
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H11C, bytefunctions.setOffset((SJUMPTilesT1 + 9), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H120, bytefunctions.setOffset((SJUMPPalT1 + 9), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H128, bytefunctions.setOffset((SJUMPAniT1 + 19), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H124, bytefunctions.setOffset((SJUMPAniT1 + 15), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H12C, bytefunctions.setOffset((SJUMPInfoT1 + 9), False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H11C, bytefunctions.setOffset(SJUMPTilesT1 + 9, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H120, bytefunctions.setOffset(SJUMPPalT1 + 9, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H128, bytefunctions.setOffset(SJUMPAniT1 + 19, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H124, bytefunctions.setOffset(SJUMPAniT1 + 15, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H12C, bytefunctions.setOffset(SJUMPInfoT1 + 9, False))
             ' This game stores TilesT2 plus 5, where the other branches add 9.
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H134, bytefunctions.setOffset((SJUMPTilesT2 + 5), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H138, bytefunctions.setOffset((SJUMPPalT2 + 9), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H140, bytefunctions.setOffset((SJUMPAniT2 + 19), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H13C, bytefunctions.setOffset((SJUMPAniT2 + 15), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H144, bytefunctions.setOffset((SJUMPInfoT2 + 9), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H14C, bytefunctions.setOffset((SJUMPBlock + 21), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H150, bytefunctions.setOffset((SJUMPBlock + 29), False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H134, bytefunctions.setOffset(SJUMPTilesT2 + 5, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H138, bytefunctions.setOffset(SJUMPPalT2 + 9, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H140, bytefunctions.setOffset(SJUMPAniT2 + 19, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H13C, bytefunctions.setOffset(SJUMPAniT2 + 15, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H144, bytefunctions.setOffset(SJUMPInfoT2 + 9, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H14C, bytefunctions.setOffset(SJUMPBlock + 21, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H150, bytefunctions.setOffset(SJUMPBlock + 29, False))
         ElseIf DNS.ROMCODE Like "BPE?" Then
-            I4 = My.Resources.S_BPE
-            I4 = StatusbyteandHeader(I4, &H118, &H11C)
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H120, bytefunctions.setOffset((SJUMPTilesT1 + 9), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H124, bytefunctions.setOffset((SJUMPPalT1 + 9), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H12C, bytefunctions.setOffset((SJUMPAniT1 + 19), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H128, bytefunctions.setOffset((SJUMPAniT1 + 15), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H130, bytefunctions.setOffset((SJUMPInfoT1 + 9), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H134, bytefunctions.setOffset((SJUMPTilesT2 + 9), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H138, bytefunctions.setOffset((SJUMPPalT2 + 9), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H140, bytefunctions.setOffset((SJUMPAniT2 + 19), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H13C, bytefunctions.setOffset((SJUMPAniT2 + 15), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H144, bytefunctions.setOffset((SJUMPInfoT2 + 9), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H150, bytefunctions.setOffset((SJUMPBlock + 29), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H14C, bytefunctions.setOffset((SJUMPBlock + 21), False))
+            Engine = My.Resources.S_BPE
+            Engine = StatusbyteandHeader(Engine, &H118, &H11C)
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H120, bytefunctions.setOffset(SJUMPTilesT1 + 9, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H124, bytefunctions.setOffset(SJUMPPalT1 + 9, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H12C, bytefunctions.setOffset(SJUMPAniT1 + 19, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H128, bytefunctions.setOffset(SJUMPAniT1 + 15, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H130, bytefunctions.setOffset(SJUMPInfoT1 + 9, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H134, bytefunctions.setOffset(SJUMPTilesT2 + 9, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H138, bytefunctions.setOffset(SJUMPPalT2 + 9, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H140, bytefunctions.setOffset(SJUMPAniT2 + 19, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H13C, bytefunctions.setOffset(SJUMPAniT2 + 15, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H144, bytefunctions.setOffset(SJUMPInfoT2 + 9, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H150, bytefunctions.setOffset(SJUMPBlock + 29, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H14C, bytefunctions.setOffset(SJUMPBlock + 21, False))
         Else
-            I4 = My.Resources.S
-            I4 = StatusbyteandHeader(I4, &H118, &H11C)
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H120, bytefunctions.setOffset((SJUMPTilesT1 + 9), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H124, bytefunctions.setOffset((SJUMPPalT1 + 9), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H12C, bytefunctions.setOffset((SJUMPAniT1 + 19), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H128, bytefunctions.setOffset((SJUMPAniT1 + 15), False))
+            Engine = My.Resources.S
+            Engine = StatusbyteandHeader(Engine, &H118, &H11C)
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H120, bytefunctions.setOffset(SJUMPTilesT1 + 9, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H124, bytefunctions.setOffset(SJUMPPalT1 + 9, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H12C, bytefunctions.setOffset(SJUMPAniT1 + 19, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H128, bytefunctions.setOffset(SJUMPAniT1 + 15, False))
             ' This branch adds 11 to InfoT1, where the other two add 9.
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H130, bytefunctions.setOffset((SJUMPInfoT1 + 11), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H134, bytefunctions.setOffset((SJUMPTilesT2 + 9), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H138, bytefunctions.setOffset((SJUMPPalT2 + 9), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H140, bytefunctions.setOffset((SJUMPAniT2 + 19), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H13C, bytefunctions.setOffset((SJUMPAniT2 + 15), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H144, bytefunctions.setOffset((SJUMPInfoT2 + 9), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H150, bytefunctions.setOffset((SJUMPBlock + 29), False))
-            I4 = bytefunctions.insertOffsetinEngine(I4, &H14C, bytefunctions.setOffset((SJUMPBlock + 21), False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H130, bytefunctions.setOffset(SJUMPInfoT1 + 11, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H134, bytefunctions.setOffset(SJUMPTilesT2 + 9, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H138, bytefunctions.setOffset(SJUMPPalT2 + 9, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H140, bytefunctions.setOffset(SJUMPAniT2 + 19, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H13C, bytefunctions.setOffset(SJUMPAniT2 + 15, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H144, bytefunctions.setOffset(SJUMPInfoT2 + 9, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H150, bytefunctions.setOffset(SJUMPBlock + 29, False))
+            Engine = bytefunctions.insertOffsetinEngine(Engine, &H14C, bytefunctions.setOffset(SJUMPBlock + 21, False))
         End If
-        Return I4
+        Return Engine
     End Function
     ''' <summary>
     ''' Returns False as soon as the engine bytes cannot be written. In that case no header or
     ''' pointers are touched.
     ''' </summary>
     Function insertS(ByVal HexOffset As String) As Boolean
-        Dim setOffset As Long = bytefunctions.OffsetfromHex(HexOffset)
-        Dim S4 As Byte() = getSengine()
+        Dim Offset As Long = bytefunctions.OffsetfromHex(HexOffset)
+        Dim Engine As Byte() = getSengine()
         ' Bytes 10 and 14 store the index plus one, and bytes 18 and 22 store the raw index. cROM
         ' reverses this when loading, so keep both sides in step.
-        S4(10) = DNS.ComboBox9.SelectedIndex + 1
-        S4(14) = DNS.ComboBox10.SelectedIndex + 1
+        Engine(10) = DNS.ComboBox9.SelectedIndex + 1
+        Engine(14) = DNS.ComboBox10.SelectedIndex + 1
         ' A SelectedIndex of -1 (no selection) cannot be stored in a Byte.
-        S4(18) = DNS.ComboBox11.SelectedIndex
-        S4(22) = DNS.ComboBox12.SelectedIndex
-        If bytefunctions.insertBytearrayinROM(setOffset, S4) = False Then Return False
+        Engine(18) = DNS.ComboBox11.SelectedIndex
+        Engine(22) = DNS.ComboBox12.SelectedIndex
+        If bytefunctions.insertBytearrayinROM(Offset, Engine) = False Then Return False
         Dim hoffset As Long = bytefunctions.OffsetfromHex(DNS.TextBox12.Text)
         ' A header position that still reads &HFFFFFFFF gets a minimal header written first.
         If bytefunctions.getOffset(hoffset) = &HFFFFFFFFL Then SHeader.setminHeader(hoffset)
-        Dim S5 As New SPointer(SJUMPTilesT1, SJUMPPalT1, SJUMPAniT1, SJUMPInfoT1,
+        Dim Pointers As New SPointer(SJUMPTilesT1, SJUMPPalT1, SJUMPAniT1, SJUMPInfoT1,
         SJUMPTilesT2, SJUMPPalT2, SJUMPAniT2, SJUMPInfoT2, SJUMPBlock)
-        Dim S As SPointer.SeasonsROMType
+        Dim ROMType As SPointer.SeasonsROMType
         ' This ROM type must follow the same branching as getSengine, so the pointers match the
         ' engine layout that was written.
         If DNS.ROMCODE Like "AX??" Then
-            S = SPointer.SeasonsROMType.AX
+            ROMType = SPointer.SeasonsROMType.AX
         ElseIf DNS.ROMCODE Like "BPE?" Then
-            S = SPointer.SeasonsROMType.E
+            ROMType = SPointer.SeasonsROMType.E
         Else
-            S = SPointer.SeasonsROMType.FRLG
+            ROMType = SPointer.SeasonsROMType.FRLG
         End If
-        Return S5.insertPointers(setOffset, S)
+        Return Pointers.insertPointers(Offset, ROMType)
     End Function
     ''' <summary>
     ''' Returns True when an engine is already installed and its settings were loaded into the form.
