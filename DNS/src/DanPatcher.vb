@@ -58,21 +58,19 @@ Public Class DanPatcher
             binary(280 + i) = tmp(i)
             i += 1
         End While
-        tmp = vval
         i = 0
         While i < 4
-            binary(272 + i) = tmp(i)
+            binary(272 + i) = vval(i)
             i += 1
         End While
-        tmp = nval
         i = 0
         While i < 4
-            binary(276 + i) = tmp(i)
+            binary(276 + i) = nval(i)
             i += 1
         End While
         Return binary
     End Function
-    Private Function insertPointerData(ByVal Offset As Integer)
+    Private Function insertPointerData(ByVal Offset As Integer) As Boolean
         Dim tmp(1) As Byte
         tmp(0) = &H8
         tmp(1) = &H47
@@ -81,7 +79,7 @@ Public Class DanPatcher
         Return insertBytearrayinROM(DANJUMPFROM, setOffset(Offset + 1, False))
     End Function
 
-    Private Function erasePointerData()
+    Private Function erasePointerData() As Boolean
         Dim tmp(1) As Byte
         tmp(0) = &H81
         tmp(1) = &H60
@@ -145,9 +143,9 @@ Public Class DanPatcher
         ' in 10-14. Example: red and blue checked give &H7C1F. That value is then copied into both
         ' 16-bit halves, giving &H7C1F7C1F.
         b = &H7C00 * trueto1(My.Forms.DNS.CheckBox1.Checked)
-        Dim name As Long = CLng(r + g + b)
-        name = CLng(name * &H10000 + name)
-        tmp = setRAMOffset(name)
+        Dim colour As Long = r + g + b
+        colour = colour * &H10000 + colour
+        tmp = setRAMOffset(colour)
         i = 0
         While i < 4
             dan_Binary(j + i) = tmp(i)
@@ -156,9 +154,9 @@ Public Class DanPatcher
         r = 31 * trueto1(My.Forms.DNS.CheckBox6.Checked)
         g = &H3E0 * trueto1(My.Forms.DNS.CheckBox5.Checked)
         b = &H7C00 * trueto1(My.Forms.DNS.CheckBox4.Checked)
-        name = CLng(r + g + b)
-        name = CLng(name * &H10000 + name)
-        tmp = setRAMOffset(name)
+        colour = r + g + b
+        colour = colour * &H10000 + colour
+        tmp = setRAMOffset(colour)
         i = 0
         While i < 4
             dan_Binary(j + 4 + i) = tmp(i)
@@ -167,9 +165,9 @@ Public Class DanPatcher
         r = 31 * trueto1(My.Forms.DNS.CheckBox9.Checked)
         g = &H3E0 * trueto1(My.Forms.DNS.CheckBox8.Checked)
         b = &H7C00 * trueto1(My.Forms.DNS.CheckBox7.Checked)
-        name = CLng(r + g + b)
-        name = CLng(name * &H10000 + name)
-        tmp = setRAMOffset(name)
+        colour = r + g + b
+        colour = colour * &H10000 + colour
+        tmp = setRAMOffset(colour)
         i = 0
         While i < 4
             dan_Binary(j + 8 + i) = tmp(i)
@@ -178,9 +176,9 @@ Public Class DanPatcher
         r = 31 * trueto1(My.Forms.DNS.CheckBox12.Checked)
         g = &H3E0 * trueto1(My.Forms.DNS.CheckBox11.Checked)
         b = &H7C00 * trueto1(My.Forms.DNS.CheckBox10.Checked)
-        name = CLng(r + g + b)
-        name = CLng(name * &H10000 + name)
-        tmp = setRAMOffset(name)
+        colour = r + g + b
+        colour = colour * &H10000 + colour
+        tmp = setRAMOffset(colour)
         i = 0
         While i < 4
             dan_Binary(j + 12 + i) = tmp(i)
@@ -189,9 +187,9 @@ Public Class DanPatcher
         r = 31 * trueto1(My.Forms.DNS.CheckBox15.Checked)
         g = &H3E0 * trueto1(My.Forms.DNS.CheckBox14.Checked)
         b = &H7C00 * trueto1(My.Forms.DNS.CheckBox13.Checked)
-        name = CLng(r + g + b)
-        name = CLng(name * &H10000 + name)
-        tmp = setRAMOffset(name)
+        colour = r + g + b
+        colour = colour * &H10000 + colour
+        tmp = setRAMOffset(colour)
         i = 0
         While i < 4
             dan_Binary(j + 16 + i) = tmp(i)
@@ -200,9 +198,9 @@ Public Class DanPatcher
         r = 31 * trueto1(My.Forms.DNS.CheckBox18.Checked)
         g = &H3E0 * trueto1(My.Forms.DNS.CheckBox17.Checked)
         b = &H7C00 * trueto1(My.Forms.DNS.CheckBox16.Checked)
-        name = CLng(r + g + b)
-        name = CLng(name * &H10000 + name)
-        tmp = setRAMOffset(name)
+        colour = r + g + b
+        colour = colour * &H10000 + colour
+        tmp = setRAMOffset(colour)
         i = 0
         While i < 4
             dan_Binary(j + 20 + i) = tmp(i)
@@ -225,14 +223,14 @@ Public Class DanPatcher
         ' If the body write fails, nothing else is written. If it succeeds but a pointer write
         ' fails, the body stays in the image and only the False result reports it.
         If Not insertBytearrayinROM(Offset, dan_Binary) Then Return False
-        Return CBool(insertPointerData(CInt(Offset)))
+        Return insertPointerData(CInt(Offset))
 
     End Function
     Public Function eraseDAN(ByVal HexOffset As String) As Boolean
         Dim Offset As Long = OffsetfromHex(HexOffset)
         ' The jump bytes and pointer are restored only after the fill succeeds.
         If eraseBytesinROM(Offset, &HFF, 300) = False Then Return False
-        Return CBool(erasePointerData())
+        Return erasePointerData()
     End Function
     Public Function LoadFromRom() As Boolean
         ' In every pair below, DANJUMPFROM is DANJUMP + &H32. A ROM code that is not listed leaves
@@ -338,7 +336,7 @@ Public Class DanPatcher
         ' ComboBox's item range. Controls already set keep their new values, and the method still
         ' returns True.
         Try
-            Dim r, g, b As Integer
+            Dim r, g As Integer
             ' Byte 5 of the routine selects the layout. &H32 matches the offsets insertDAN writes,
             ' for example &HD4 = 212, &HEC = 236 and &H124 = 292. Any other value is read with the
             ' second layout below.
