@@ -7,14 +7,12 @@ Public Class DneEngineInserter
         ' The engine is 64 bytes: the first 32 come from DANEvoD, the last 32 from DANEvoN. Each
         ' resource must hold at least 32 bytes or the copy throws.
         Dim DANEvoData(63) As Byte
-        Dim temp1(31), temp2(31) As Byte
-
-        temp1 = My.Resources.DANEvoD
-        temp2 = My.Resources.DANEvoN
+        Dim dayHalf As Byte() = My.Resources.DANEvoD
+        Dim nightHalf As Byte() = My.Resources.DANEvoN
 
         For i = 0 To 31
-            DANEvoData(i) = temp1(i)
-            DANEvoData(i + 32) = temp2(i)
+            DANEvoData(i) = dayHalf(i)
+            DANEvoData(i + 32) = nightHalf(i)
         Next
 
         Return DANEvoData
@@ -29,95 +27,96 @@ Public Class DneEngineInserter
 
     Public Function insertDNE(ByVal HexOffset As String) As Boolean
         Dim Offset As Long = bytefunctions.OffsetfromHex(HexOffset)
-        Dim DIsub As Long
-        Dim NIsub As Long
+        Dim DANJUMP As Long
+        Dim DANJUMPFROM As Long
+        Dim DANOffset As Long
 
         Dim DANEvo As Byte() = getDNEengine()
         Dim tempArray As Byte()
         Dim tempInt As Integer
 
         If DNS.ROMCODE = "BPRD" Or DNS.ROMCODE = "BPGD" Then
-            DIsub = &H703FA
-            NIsub = &H7042C
+            DANJUMP = &H703FA
+            DANJUMPFROM = &H7042C
         ElseIf DNS.ROMCODE = "BPRE" Or DNS.ROMCODE = "BPGE" Then
-            DIsub = &H70496
-            NIsub = &H704C8
+            DANJUMP = &H70496
+            DANJUMPFROM = &H704C8
         ElseIf DNS.ROMCODE = "BPRJ" Or DNS.ROMCODE = "BPGJ" Then
-            DIsub = &H6FC3A
-            NIsub = &H6FC6C
+            DANJUMP = &H6FC3A
+            DANJUMPFROM = &H6FC6C
         ElseIf DNS.ROMCODE = "BPRI" Or DNS.ROMCODE = "BPGI" Then
-            DIsub = &H703E6
-            NIsub = &H70418
+            DANJUMP = &H703E6
+            DANJUMPFROM = &H70418
         ElseIf DNS.ROMCODE = "BPRS" Or DNS.ROMCODE = "BPGS" Then
-            DIsub = &H704CE
-            NIsub = &H70500
+            DANJUMP = &H704CE
+            DANJUMPFROM = &H70500
         ElseIf DNS.ROMCODE = "BPRF" Or DNS.ROMCODE = "BPGF" Then
-            DIsub = &H704BA
-            NIsub = &H704EC
+            DANJUMP = &H704BA
+            DANJUMPFROM = &H704EC
         ElseIf DNS.ROMCODE = "BPED" Then
-            DIsub = &HA19FE
-            NIsub = &HA1A30
+            DANJUMP = &HA19FE
+            DANJUMPFROM = &HA1A30
         ElseIf DNS.ROMCODE = "BPEE" Then
-            DIsub = &HA19E2
-            NIsub = &HA1A14
+            DANJUMP = &HA19E2
+            DANJUMPFROM = &HA1A14
         ElseIf DNS.ROMCODE = "BPEJ" Then
-            DIsub = &HA12AA
-            NIsub = &HA12DC
+            DANJUMP = &HA12AA
+            DANJUMPFROM = &HA12DC
         ElseIf DNS.ROMCODE = "BPEI" Or DNS.ROMCODE = "BPEF" Or DNS.ROMCODE = "BPES" Then
-            DIsub = &HA19F6
-            NIsub = &HA1A28
+            DANJUMP = &HA19F6
+            DANJUMPFROM = &HA1A28
         ElseIf DNS.ROMCODE = "AXPD" Then
-            DIsub = &H73EC6
-            NIsub = &H73EF8
+            DANJUMP = &H73EC6
+            DANJUMPFROM = &H73EF8
         ElseIf DNS.ROMCODE = "AXPE" Then
-            DIsub = &H73B06
-            NIsub = &H73B38
+            DANJUMP = &H73B06
+            DANJUMPFROM = &H73B38
         ElseIf DNS.ROMCODE = "AXPJ" Then
-            DIsub = &H70B3E
-            NIsub = &H70B70
+            DANJUMP = &H70B3E
+            DANJUMPFROM = &H70B70
         ElseIf DNS.ROMCODE = "AXPS" Then
-            DIsub = &H73FC2
-            NIsub = &H73FF4
+            DANJUMP = &H73FC2
+            DANJUMPFROM = &H73FF4
         ElseIf DNS.ROMCODE = "AXPI" Then
-            DIsub = &H73EDA
-            NIsub = &H73F0C
+            DANJUMP = &H73EDA
+            DANJUMPFROM = &H73F0C
         ElseIf DNS.ROMCODE = "AXPF" Then
-            DIsub = &H73FB6
-            NIsub = &H73FE8
+            DANJUMP = &H73FB6
+            DANJUMPFROM = &H73FE8
         ElseIf DNS.ROMCODE = "AXVD" Then
-            DIsub = &H73EC2
-            NIsub = &H73EF4
+            DANJUMP = &H73EC2
+            DANJUMPFROM = &H73EF4
         ElseIf DNS.ROMCODE = "AXVE" Then
-            DIsub = &H73B02
-            NIsub = &H73B34
+            DANJUMP = &H73B02
+            DANJUMPFROM = &H73B34
         ElseIf DNS.ROMCODE = "AXVJ" Then
-            DIsub = &H70B3A
-            NIsub = &H70B6C
+            DANJUMP = &H70B3A
+            DANJUMPFROM = &H70B6C
         ElseIf DNS.ROMCODE = "AXVS" Then
-            DIsub = &H73FBE
-            NIsub = &H73FF0
+            DANJUMP = &H73FBE
+            DANJUMPFROM = &H73FF0
         ElseIf DNS.ROMCODE = "AXVI" Then
-            DIsub = &H73ED6
-            NIsub = &H73F08
+            DANJUMP = &H73ED6
+            DANJUMPFROM = &H73F08
         ElseIf DNS.ROMCODE = "AXVF" Then
-            DIsub = &H73FB2
-            NIsub = &H73FE4
+            DANJUMP = &H73FB2
+            DANJUMPFROM = &H73FE4
         End If
 
 
         ' The engine takes its RAM address from the day-and-night routine, so that routine must be
-        ' installed: insertDAN writes &H08 at its hook, DIsub.
-        If DNS.ROM(DIsub) <> &H8 Then Return False
-        ' NIsub holds the hook's pointer to that routine. Clearing bit 0 turns it into an even
+        ' installed: insertDAN writes &H08 at its hook, DANJUMP.
+        If DNS.ROM(DANJUMP) <> &H8 Then Return False
+        ' DANJUMPFROM holds the hook's pointer to that routine. Clearing bit 0 turns it into an even
         ' address before it is mapped to a file offset.
-        DIsub = bytefunctions.getOffset(NIsub) And &HFFFFFFFEL
+        DANOffset = bytefunctions.getOffset(DANJUMPFROM) And &HFFFFFFFEL
         ' Subtracting &H8000000 maps a ROM pointer to a file offset, e.g. &H8A1A14 becomes
         ' &HA1A14.
-        DIsub = DIsub - &H8000000
+        DANOffset = DANOffset - &H8000000
 
         ' The address read here goes into both the day half (bytes 20-23) and the night half
         ' (bytes 52-55) of the engine.
-        tempArray = bytefunctions.setRAMOffset(bytefunctions.getOffset(DIsub + &HEC))
+        tempArray = bytefunctions.setRAMOffset(bytefunctions.getOffset(DANOffset + &HEC))
 
         For tempInt = 0 To 3
             DANEvo(20 + tempInt) = tempArray(tempInt)
