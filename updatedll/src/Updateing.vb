@@ -47,7 +47,7 @@ Public Class Updateing
                 writer = New BinaryWriter(fStream)
                 Me.length = resp.ContentLength
                 Do
-                    readLen = reader.Read(buffer, 0, 1024)
+                    readLen = reader.Read(buffer, 0, buffer.Length)
                     writer.Write(buffer, 0, readLen)
                     copied += readLen
                     ' A server may send no length or a wrong one; the last report uses the real size.

@@ -21,7 +21,7 @@ Public NotInheritable Class download
             writer = New BinaryWriter(fstream)
 
             Do
-                bytesread = reader.Read(Data, 0, 1024)
+                bytesread = reader.Read(Data, 0, Data.Length)
                 writer.Write(Data, 0, bytesread)
 
             Loop Until bytesread = 0
@@ -49,7 +49,7 @@ Public NotInheritable Class download
             reader = New BinaryReader(webresp.GetResponseStream, System.Text.Encoding.ASCII)
 
             Do
-                bytesread = reader.Read(Data, 0, 1024)
+                bytesread = reader.Read(Data, 0, Data.Length)
                 str = str + New String(Data, 0, bytesread)
             Loop Until bytesread = 0
             reader.Close()

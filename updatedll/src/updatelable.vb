@@ -149,27 +149,27 @@ Public Class updatelable
     End Sub
 
     Private Function checknew(ByVal toolVersion As String, ByVal newtoolVersion As String) As Boolean
-        Dim tmp() As String
-        Dim tmp2() As String
-        tmp = Split(toolVersion, ".")
-        tmp2 = Split(newtoolVersion, ".")
+        Dim toolParts() As String
+        Dim newParts() As String
+        toolParts = Split(toolVersion, ".")
+        newParts = Split(newtoolVersion, ".")
         ' A part that a version leaves out counts as 0.
-        ReDim Preserve tmp(3), tmp2(3)
+        ReDim Preserve toolParts(3), newParts(3)
         'Major
-        If Val(tmp(0)) < Val(tmp2(0)) Then
+        If Val(toolParts(0)) < Val(newParts(0)) Then
             Return True
         End If
         'Minor
-        If Val(tmp(1)) < Val(tmp2(1)) And Val(tmp(0)) = Val(tmp2(0)) Then
+        If Val(toolParts(1)) < Val(newParts(1)) And Val(toolParts(0)) = Val(newParts(0)) Then
             Return True
         End If
 
         'Build
-        If Val(tmp(2)) < Val(tmp2(2)) And Val(tmp(1)) = Val(tmp2(1)) And Val(tmp(0)) = Val(tmp2(0)) Then
+        If Val(toolParts(2)) < Val(newParts(2)) And Val(toolParts(1)) = Val(newParts(1)) And Val(toolParts(0)) = Val(newParts(0)) Then
             Return True
         End If
         'Revision
-        If Val(tmp(3)) < Val(tmp2(3)) And Val(tmp(2)) = Val(tmp2(2)) And Val(tmp(1)) = Val(tmp2(1)) And Val(tmp(0)) = Val(tmp2(0)) Then
+        If Val(toolParts(3)) < Val(newParts(3)) And Val(toolParts(2)) = Val(newParts(2)) And Val(toolParts(1)) = Val(newParts(1)) And Val(toolParts(0)) = Val(newParts(0)) Then
             Return True
         End If
         Return False
