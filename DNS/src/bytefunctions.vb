@@ -4,14 +4,14 @@ Public Class bytefunctions
     ''' &amp;H8001234. The pointer base is not removed.
     ''' </summary>
     Public Shared Function getOffset(ByVal startOffset As Integer) As Int64
-        Dim O1 As Int64 = DNS.ROM(startOffset)
-        Dim O2 As Int64 = DNS.ROM(startOffset + 1)
-        O1 = O1 + (O2 << 8)
-        O2 = DNS.ROM(startOffset + 2)
-        O1 = O1 + (O2 << 16)
-        O2 = DNS.ROM(startOffset + 3)
-        O1 = O1 + (O2 << 24)
-        getOffset = O1
+        Dim Value As Int64 = DNS.ROM(startOffset)
+        Dim NextByte As Int64 = DNS.ROM(startOffset + 1)
+        Value = Value + (NextByte << 8)
+        NextByte = DNS.ROM(startOffset + 2)
+        Value = Value + (NextByte << 16)
+        NextByte = DNS.ROM(startOffset + 3)
+        Value = Value + (NextByte << 24)
+        getOffset = Value
     End Function
 
     ''' <summary>
